@@ -1,0 +1,143 @@
+Imports System.Data.SqlClient
+
+Public Class clsABQStatistic
+    Private m_apTime() As Point
+    Private m_iTimes() As Integer
+    Private m_iDeltaTime As Integer
+    Private m_iMaxTime As Integer = 0
+    Private m_iMinTime As Integer = 100
+
+    Private m_apWC() As Point
+    Private m_iWCs() As Integer
+    Private m_apNF() As Point
+    Private m_iNFs() As Integer
+
+    Private m_apTot() As Point
+    Private m_iTot As Integer
+    Private m_iMaxTot As Integer = 0
+    Private m_iMinTot As Integer = 500
+    Private m_iDeltaTot As Integer
+
+    Private m_iCount As Integer = 0
+
+    Private m_iIDs() As Integer
+    Private m_bConfigChanged() As Boolean
+
+    Private m_iClientWidth As Integer
+    Private m_iClientHeight As Integer
+    Private m_iUnitWidth As Integer
+
+    Private m_oTest As New clsABQTest
+    Private Const MAX_COLS = 100
+
+    Public Sub New()
+
+    End Sub
+
+    Public Function ID(ByVal i As Integer) As Integer
+        Return m_iIDs(i)
+    End Function
+
+    Public Sub Fill(ByVal sConfigName)
+        Dim myConnection As New SqlConnection(m_oTest.GetConnectionString)
+        Dim myReader As SqlDataReader
+        Dim myCommand As SqlCommand
+        Dim mySQL As String
+        Dim sDate As String
+
+        ' ReDim with an upper bound of MAX_COLS gives 101 slots, so a setting with more than 101
+        ' result rows overflows the arrays.
+        ReDim m_iTimes(MAX_COLS)
+        ReDim m_iWCs(MAX_COLS)
+        ReDim m_iNFs(MAX_COLS)
+        ReDim m_iIDs(MAX_COLS)
+        ReDim m_bConfigChanged(MAX_COLS)
+        reset()
+        myConnection.Open()
+        mySQL = "SELECT configDate,timeUsed,wrongChecked,notFound,ID FROM abq WHERE configName=@configName;"
+        myCommand = New SqlCommand(mySQL, myConnection)
+        ' A name of Nothing is sent as an empty string rather than as a null parameter.
+        myCommand.Parameters.AddWithValue("@configName", CStr(If(sConfigName, "")))
+        myReader = myCommand.ExecuteReader()
+        sDate = ""
+        Do While myReader.Read()
+            ' Only a change of configDate between consecutive rows marks a new group. The first
+            ' row is never marked, and identical dates count as one group only when they arrive
+            ' adjacent.
+            If sDate <> myReader.Item(0).ToString Then
+                sDate = myReader.Item(0).ToString
+                If m_iCount > 0 Then
+                    m_bConfigChanged(m_iCount) = True
+                End If
+            End If
+            m_iTimes(m_iCount) = myReader.GetInt16(1)
+            m_iWCs(m_iCount) = myReader.GetInt16(2)
+            m_iNFs(m_iCount) = myReader.GetInt16(3)
+            m_iIDs(m_iCount) = myReader.GetInt64(4)
+            setMinMax()
+            m_iCount = m_iCount + 1
+        Loop
+        myReader.Close()
+        myConnection.Close()
+
+    End Sub
+
+    Public Sub Clear(ByVal pic As PictureBox)
+        Dim gr As Graphics
+        gr = Graphics.FromImage(pic.Image)
+        ' Alpha 225 leaves the cleared image slightly transparent white.
+        gr.Clear(Color.FromArgb(225, 255, 255, 255))
+    End Sub
+    Private Sub reset()
+        m_iCount = 0
+        m_iMaxTime = 0
+        m_iMinTime = 100
+        m_iMaxTot = 0
+        m_iMinTot = 500
+    End Sub
+
+    ''' <summary>
+    ''' A zero span is widened so that scaling by the span never divides by zero. For example, min =
+    ''' max = 30 becomes 29..31 with a span of 2.
+    ''' </summary>
+    Private Sub checkDeltas()
+        If m_iDeltaTime = 0 Then
+            m_iMinTime = m_iMinTime - 1
+            m_iMaxTime = m_iMaxTime + 1
+            m_iDeltaTime = 2
+        End If
+
+        m_iDeltaTot = m_iMaxTot - m_iMinTot
+        If m_iDeltaTot = 0 Then
+            m_iDeltaTot = 1
+            m_iMaxTot = m_iMaxTot + 1
+        End If
+
+    End Sub
+
+    Private Sub setMinMax()
+        ' The maximum is tracked on the sum of wrong and not-found counts, while the minimum is
+        ' tracked on the smaller single count. The span therefore covers both kinds of values.
+        If m_iMaxTime < m_iTimes(m_iCount) Then m_iMaxTime = m_iTimes(m_iCount)
+        If m_iMinTime > m_iTimes(m_iCount) Then m_iMinTime = m_iTimes(m_iCount)
+        m_iDeltaTime = m_iMaxTime - m_iMinTime
+        If m_iMaxTot < m_iWCs(m_iCount) + m_iNFs(m_iCount) Then m_iMaxTot = m_iWCs(m_iCount) + m_iNFs(m_iCount)
+        If m_iMinTot > m_iWCs(m_iCount) Then m_iMinTot = m_iWCs(m_iCount)
+        If m_iMinTot > m_iNFs(m_iCount) Then m_iMinTot = m_iNFs(m_iCount)
+    End Sub
+
+#Region "Properties"
+    Public ReadOnly Property Count() As Integer
+        Get
+            Return m_iCount
+        End Get
+    End Property
+    Public ReadOnly Property UnitWidth() As Integer
+        Get
+            Return m_iUnitWidth
+        End Get
+    End Property
+#End Region
+
+
+End Class
