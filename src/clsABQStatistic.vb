@@ -88,6 +88,52 @@ Public Class clsABQStatistic
         ' Alpha 225 leaves the cleared image slightly transparent white.
         gr.Clear(Color.FromArgb(225, 255, 255, 255))
     End Sub
+    ''' <summary>
+    ''' Draws the selected series onto pic.Image without clearing it, then refreshes pic. Result i
+    ''' sits at x = i * UnitWidth; a result whose setup was changed gets a grey line at its x.
+    ''' </summary>
+    Public Sub Show(ByVal pic As PictureBox, ByVal bTime As Boolean, ByVal bWC As Boolean, ByVal bNF As Boolean)
+        Dim gr As Graphics
+        Dim i, x As Integer
+
+        checkDeltas()
+        m_iClientWidth = pic.Image.Width
+        m_iClientHeight = pic.Image.Height
+        If m_iCount > 1 Then m_iUnitWidth = m_iClientWidth \ (m_iCount - 1) Else m_iUnitWidth = 0
+        If m_iCount = 0 Then Exit Sub
+
+        ReDim m_apTime(m_iCount - 1)
+        ReDim m_apWC(m_iCount - 1)
+        ReDim m_apNF(m_iCount - 1)
+        gr = Graphics.FromImage(pic.Image)
+        For i = 0 To m_iCount - 1
+            x = i * m_iUnitWidth
+            If m_bConfigChanged(i) Then gr.DrawLine(Pens.Gray, x, 0, x, m_iClientHeight)
+            m_apTime(i) = New Point(x, getY(m_iTimes(i), m_iMinTime, m_iDeltaTime))
+            m_apWC(i) = New Point(x, getY(m_iWCs(i), m_iMinTot, m_iDeltaTot))
+            m_apNF(i) = New Point(x, getY(m_iNFs(i), m_iMinTot, m_iDeltaTot))
+        Next
+        If bTime Then drawSeries(gr, Pens.Black, m_apTime)
+        If bWC Then drawSeries(gr, Pens.Blue, m_apWC)
+        If bNF Then drawSeries(gr, Pens.Red, m_apNF)
+        gr.Dispose()
+        pic.Refresh()
+    End Sub
+
+    Private Function getY(ByVal iValue As Integer, ByVal iMin As Integer, ByVal iDelta As Integer) As Integer
+        ' The minimum lies on the bottom row, min + delta on the top row.
+        Return (m_iClientHeight - 1) - (iValue - iMin) * (m_iClientHeight - 1) \ iDelta
+    End Function
+
+    Private Sub drawSeries(ByVal gr As Graphics, ByVal oPen As Pen, ByVal ap() As Point)
+        ' A single result has no line to draw, so it is marked by a dot.
+        If ap.Length > 1 Then
+            gr.DrawLines(oPen, ap)
+        Else
+            gr.FillRectangle(New SolidBrush(oPen.Color), ap(0).X, ap(0).Y - 1, 3, 3)
+        End If
+    End Sub
+
     Private Sub reset()
         m_iCount = 0
         m_iMaxTime = 0
