@@ -100,23 +100,23 @@ Public Class clsABQStatistic
         m_iClientWidth = pic.Image.Width
         m_iClientHeight = pic.Image.Height
         If m_iCount > 1 Then m_iUnitWidth = m_iClientWidth \ (m_iCount - 1) Else m_iUnitWidth = 0
-        If m_iCount = 0 Then Exit Sub
-
-        ReDim m_apTime(m_iCount - 1)
-        ReDim m_apWC(m_iCount - 1)
-        ReDim m_apNF(m_iCount - 1)
-        gr = Graphics.FromImage(pic.Image)
-        For i = 0 To m_iCount - 1
-            x = i * m_iUnitWidth
-            If m_bConfigChanged(i) Then gr.DrawLine(Pens.Gray, x, 0, x, m_iClientHeight)
-            m_apTime(i) = New Point(x, getY(m_iTimes(i), m_iMinTime, m_iDeltaTime))
-            m_apWC(i) = New Point(x, getY(m_iWCs(i), m_iMinTot, m_iDeltaTot))
-            m_apNF(i) = New Point(x, getY(m_iNFs(i), m_iMinTot, m_iDeltaTot))
-        Next
-        If bTime Then drawSeries(gr, Pens.Black, m_apTime)
-        If bWC Then drawSeries(gr, Pens.Blue, m_apWC)
-        If bNF Then drawSeries(gr, Pens.Red, m_apNF)
-        gr.Dispose()
+        If m_iCount > 0 Then
+            ReDim m_apTime(m_iCount - 1)
+            ReDim m_apWC(m_iCount - 1)
+            ReDim m_apNF(m_iCount - 1)
+            gr = Graphics.FromImage(pic.Image)
+            For i = 0 To m_iCount - 1
+                x = i * m_iUnitWidth
+                If m_bConfigChanged(i) Then gr.DrawLine(Pens.Gray, x, 0, x, m_iClientHeight)
+                m_apTime(i) = New Point(x, getY(m_iTimes(i), m_iMinTime, m_iDeltaTime))
+                m_apWC(i) = New Point(x, getY(m_iWCs(i), m_iMinTot, m_iDeltaTot))
+                m_apNF(i) = New Point(x, getY(m_iNFs(i), m_iMinTot, m_iDeltaTot))
+            Next
+            If bTime Then drawSeries(gr, Pens.Black, m_apTime)
+            If bWC Then drawSeries(gr, Pens.Blue, m_apWC)
+            If bNF Then drawSeries(gr, Pens.Red, m_apNF)
+            gr.Dispose()
+        End If
         pic.Refresh()
     End Sub
 
