@@ -258,11 +258,20 @@ Public Class frmAKeyBuy
         doDialog()
     End Sub
 
+    Friend WithEvents docPrint As New Printing.PrintDocument
+
+    Private Sub docPrint_PrintPage(ByVal sender As Object, ByVal e As Printing.PrintPageEventArgs) Handles docPrint.PrintPage
+        ' The page shows the form as it stands, with the e-mail and the serial, on the default printer.
+        Dim oBmp As New Bitmap(Me.Width, Me.Height)
+        Graphics.FromImage(oBmp).CopyFromScreen(Me.Location, Point.Empty, Me.Size)
+        e.Graphics.DrawImage(oBmp, New Rectangle(e.MarginBounds.Location, oBmp.Size))
+    End Sub
+
     Private Sub llblOrder_LinkClicked(ByVal sender As Object, ByVal e As System.Windows.Forms.LinkLabelLinkClickedEventArgs) Handles llblOrder.LinkClicked
         ' The link text also selects the action. UpdateInfotext sets either "Print this form" or
         ' an address, and both are longer than the five characters read here.
         If llblOrder.Text.Substring(0, 5) = "Print" Then
-
+            docPrint.Print()
         Else
             ' The serial goes to the clipboard before the browser opens, so it can be pasted into
             ' the order page.
