@@ -292,8 +292,8 @@ Public Class frmStart
         files = e.Data.GetData("FileDrop", False)
         For i As Integer = 0 To files.Length - 1
             ' InStrRev returns a 1-based position, which is also the 0-based index of the next
-            ' character. For example, "C:\a\b.TCF" gives 5, so the name is "b.TCF".
-            file = files(i).Substring(InStrRev(files(i), "\"))
+            ' character. The last "\" or "/" counts, so "C:\a\b.TCF" and "/a/b.TCF" both give "b.TCF".
+            file = files(i).Substring(Math.Max(InStrRev(files(i), "\"), InStrRev(files(i), "/")))
             FileCopy(files(i), Application.StartupPath + "/" + file)
         Next
 
