@@ -46,4 +46,17 @@ Public Class ActivationTests
         ' A later start reads the e-mail's length and initials into the serial.
         Assert.Equal("18JE", m_oPair.Load(KEY).Replace("-", "").Substring(13, 4))
     End Sub
+
+    <Fact>
+    Public Sub KeyListScanTakesNoLineThatDoesNotFit()
+        m_oPair.Create()
+        Dim sList As String = Path.GetTempFileName()
+        File.WriteAllLines(sList, {"", "12345", "1ABC-DEFG-HIJK-LMNO-PQRS", "1BC0-0000-0000-0000-0001", "1BC00000000000000001"})
+        Using frm As New frmAKeyMain
+            Dim sKey As String = GetType(frmAKeyMain).GetMethod("KeyListScan", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(frm, {sList})
+            Assert.Equal("", sKey)
+        End Using
+        Assert.False(m_oPair.IsActivated())
+        Assert.Null(Registry.GetValue(KEY, "Activationkey", Nothing))
+    End Sub
 End Class
