@@ -120,6 +120,7 @@ Public Class clsActivationcodeSerialPair
         Dim s, sEMailLen As String
 
         m_sRegistryKey = sRegistryKey
+        m_dtInstDate = Registry.GetValue(m_sRegistryKey, "DT", Today())
 
         Dim sRandom As String = Registry.GetValue(m_sRegistryKey, "RN", "0")
         m_iRandom = sRandom

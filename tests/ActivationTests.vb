@@ -59,4 +59,16 @@ Public Class ActivationTests
         Assert.False(m_oPair.IsActivated())
         Assert.Null(Registry.GetValue(KEY, "Activationkey", Nothing))
     End Sub
+
+    <Fact>
+    Public Sub TrialExpiresNinetyDaysAfterTheFirstStart()
+        m_oPair.Create()
+        Assert.False(m_oPair.TrialPeriodExpired())
+        Registry.SetValue(KEY, "DT", Today.AddDays(-91).ToString)
+        ' A later start reads the first start's date; a new serial (a new e-mail) keeps it.
+        m_oPair.Load(KEY)
+        Assert.True(m_oPair.TrialPeriodExpired())
+        m_oPair.Create()
+        Assert.True(m_oPair.TrialPeriodExpired())
+    End Sub
 End Class
