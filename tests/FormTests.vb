@@ -59,4 +59,32 @@ Public Class FormTests
             File.Delete(Path.Combine(Application.StartupPath, "DROPPED2.TCF"))
         End Try
     End Sub
+
+    <Fact>
+    Public Sub WebsiteLinkCopiesTheSerialAndOpensTheBrowser()
+        Dim oPair As New clsActivationcodeSerialPair With {.RegistryKey = "HKEY_CURRENT_USER\Software\SOFTNESS\ABQ-Test-UnitTests", .ProductID = "AB"}
+        oPair.Create()
+        ' The browser is a script that writes down the address it is handed.
+        Dim sOpened As String = Path.GetTempFileName()
+        Dim sBrowser As String = sOpened & ".sh"
+        File.WriteAllText(sBrowser, "#!/bin/sh" & vbLf & "echo ""$1"" > " & sOpened & vbLf)
+        Shell("chmod +x " & sBrowser, AppWinStyle.Hide, True)
+        Dim sOld As String = Environment.GetEnvironmentVariable("BROWSER")
+        Environment.SetEnvironmentVariable("BROWSER", sBrowser)
+        Try
+            Using frm As New frmAKeyMain
+                Raise(frm, "lblWebsite_LinkClicked", Nothing)
+                Assert.Equal(oPair.SerialNo, Clipboard.GetText())
+            End Using
+            For i As Integer = 1 To 100
+                If New FileInfo(sOpened).Length > 0 Then Exit For
+                Threading.Thread.Sleep(100)
+            Next
+            Assert.Equal("http://downloads.example/abq", File.ReadAllText(sOpened).Trim())
+        Finally
+            Environment.SetEnvironmentVariable("BROWSER", sOld)
+            File.Delete(sOpened)
+            File.Delete(sBrowser)
+        End Try
+    End Sub
 End Class
