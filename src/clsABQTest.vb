@@ -52,24 +52,25 @@ Public Class clsABQTest
         Dim sError As String = ""
 
 
-        Dim connection As SqlConnection = New SqlConnection(GetConnectionString())
+        Using connection As SqlConnection = New SqlConnection(GetConnectionString())
 
-        connection.Open()
+            connection.Open()
 
-        Dim sSQL As String = "DELETE * FROM abq WHERE name=@name;"
+            Dim sSQL As String = "DELETE FROM abq WHERE configName=@name;"
 
-        Dim command As SqlCommand = New SqlCommand(sSQL, connection)
+            Dim command As SqlCommand = New SqlCommand(sSQL, connection)
 
-        command.Parameters.AddWithValue("@name", If(sConfig, ""))
+            command.Parameters.AddWithValue("@name", If(sConfig, ""))
 
-        Dim reader As SqlDataReader = command.ExecuteReader()
+            Dim reader As SqlDataReader = command.ExecuteReader()
 
-        If Not (reader.Read()) Then
-            iCount = 0
-        Else
-            iCount = reader.Item(0)
-        End If
+            If Not (reader.Read()) Then
+                iCount = reader.RecordsAffected
+            Else
+                iCount = reader.Item(0)
+            End If
 
+        End Using
         Return iCount
 
     End Function
@@ -82,22 +83,23 @@ Public Class clsABQTest
         Dim sHTML As String
 
 
-        Dim connection As SqlConnection = New SqlConnection(GetConnectionString())
+        Using connection As SqlConnection = New SqlConnection(GetConnectionString())
 
-        connection.Open()
+            connection.Open()
 
-        Dim sSQL As String = "SELECT HTMLText FROM abq WHERE ID=" & iID & ";"
+            Dim sSQL As String = "SELECT HTMLText FROM abq WHERE ID=" & iID & ";"
 
-        Dim command As SqlCommand = New SqlCommand(sSQL, connection)
+            Dim command As SqlCommand = New SqlCommand(sSQL, connection)
 
-        Dim reader As SqlDataReader = command.ExecuteReader()
+            Dim reader As SqlDataReader = command.ExecuteReader()
 
-        If Not (reader.Read()) Then
-            sHTML = ""
-        Else
-            sHTML = reader.Item(0).ToString
-        End If
+            If Not (reader.Read()) Then
+                sHTML = ""
+            Else
+                sHTML = reader.Item(0).ToString
+            End If
 
+        End Using
 
         Return sHTML
 
@@ -124,7 +126,7 @@ Public Class clsABQTest
         For i = 0 To m_oConfig.Rows - 1
             m_sa(i) = ""
             For ii = 0 To m_oConfig.Cols - 1
-                m_sa(i) = m_sa(i) + m_oConfig.Pool.Substring((iEnd * Rnd()), 1)
+                m_sa(i) = m_sa(i) + m_oConfig.Pool.Substring(Int((iEnd + 1) * Rnd()), 1)
             Next
         Next
 
@@ -277,26 +279,28 @@ Public Class clsABQTest
 
     Public Function Delete() As Boolean
 
-        Dim connection As SqlConnection = New SqlConnection(GetConnectionString())
+        Using connection As SqlConnection = New SqlConnection(GetConnectionString())
 
-        Try
+            Try
 
-            connection.Open()
+                connection.Open()
 
-            Dim sSQL As String = "DELETE FROM abq WHERE configName=@configName;"
+                Dim sSQL As String = "DELETE FROM abq WHERE configName=@configName;"
 
-            Dim command As SqlCommand = New SqlCommand(sSQL, connection)
+                Dim command As SqlCommand = New SqlCommand(sSQL, connection)
 
-            command.Parameters.AddWithValue("@configName", If(m_oConfig.Name, ""))
+                command.Parameters.AddWithValue("@configName", If(m_oConfig.Name, ""))
 
-            command.ExecuteNonQuery()
+                command.ExecuteNonQuery()
 
-            connection.Close()
+                connection.Close()
+                Return True
 
-        Catch ex As Exception
-            MessageBox.Show(ex.Message)
-        End Try
+            Catch ex As Exception
+                MessageBox.Show(ex.Message)
+            End Try
 
+        End Using
     End Function
 
     Public Property Config As clsABQConfig
@@ -310,35 +314,37 @@ Public Class clsABQTest
 
 
     Private Function Save() As Boolean
-        Dim connection As SqlConnection = New SqlConnection(GetConnectionString())
+        Using connection As SqlConnection = New SqlConnection(GetConnectionString())
 
-        Try
+            Try
 
-            connection.Open()
+                connection.Open()
 
-            Dim sSQL As String = "INSERT INTO abq(configName,configDate,timeUsed, testDate,wrongChecked,notFound,HTMLText) " & _
-                "VALUES(@configName,@configDate,@timeUsed, @testDate,@wrongChecked,@notFound,@HTMLText)"
+                Dim sSQL As String = "INSERT INTO abq(configName,configDate,timeUsed, testDate,wrongChecked,notFound,HTMLText) " & _
+                    "VALUES(@configName,@configDate,@timeUsed, @testDate,@wrongChecked,@notFound,@HTMLText)"
 
-            Dim command As SqlCommand = New SqlCommand(sSQL, connection)
+                Dim command As SqlCommand = New SqlCommand(sSQL, connection)
 
-            ' create named parameter 
-            command.Parameters.Add(New SqlParameter("@configName", SqlDbType.Text)).Value = m_oConfig.Name
-            command.Parameters.Add(New SqlParameter("@configDate", SqlDbType.DateTime)).Value = m_oConfig.Modified
-            command.Parameters.Add(New SqlParameter("@timeUsed", SqlDbType.Float)).Value = m_fTimeUsed * 100.0
-            command.Parameters.Add(New SqlParameter("@testDate", SqlDbType.DateTime)).Value = Now
-            command.Parameters.Add(New SqlParameter("@wrongChecked", SqlDbType.Int)).Value = m_iCountWrongChecked
-            command.Parameters.Add(New SqlParameter("@notFound", SqlDbType.Int)).Value = m_iCountNotFound
+                ' create named parameter 
+                command.Parameters.Add(New SqlParameter("@configName", SqlDbType.Text)).Value = m_oConfig.Name
+                command.Parameters.Add(New SqlParameter("@configDate", SqlDbType.DateTime)).Value = m_oConfig.Modified
+                command.Parameters.Add(New SqlParameter("@timeUsed", SqlDbType.Float)).Value = m_fTimeUsed * 100.0
+                command.Parameters.Add(New SqlParameter("@testDate", SqlDbType.DateTime)).Value = Now
+                command.Parameters.Add(New SqlParameter("@wrongChecked", SqlDbType.Int)).Value = m_iCountWrongChecked
+                command.Parameters.Add(New SqlParameter("@notFound", SqlDbType.Int)).Value = m_iCountNotFound
 
-            command.Parameters.Add("@HTMLText", SqlDbType.Text, m_sHTMLSheet.Length).Value = m_sHTMLSheet
+                command.Parameters.Add("@HTMLText", SqlDbType.Text, m_sHTMLSheet.Length).Value = m_sHTMLSheet
 
-            command.ExecuteNonQuery()
+                command.ExecuteNonQuery()
 
 
-            connection.Close()
+                connection.Close()
 
-        Catch ex As Exception
-            MessageBox.Show(ex.Message)
-        End Try
+            Catch ex As Exception
+                MessageBox.Show(ex.Message)
+            End Try
+
+        End Using
 
     End Function
 

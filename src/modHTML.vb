@@ -79,10 +79,9 @@ Module modHTML
   End Function
 
   Private Function GetHexColor(ByVal colorObj As Color) As String
-    ' Color.Name is an ARGB hex string such as "ffe4f2ff" only for unnamed colours, and dropping
-    ' the first two characters gives "#e4f2ff". A known colour like Color.Red has the name "Red",
-    ' and Substring then throws.
-    GetHexColor = "#" & colorObj.Name.Substring(2, 6)
+    ' The RGB part of the ARGB value as six hex digits, so "#e4f2ff"; named colours such as
+    ' Color.Red give theirs too.
+    GetHexColor = "#" & (colorObj.ToArgb() And &HFFFFFF).ToString("x6")
   End Function
 
   Public Sub HTMLSetBGColor(ByVal colorObj As Color)
@@ -118,8 +117,8 @@ Module modHTML
     sHTML = sHTML & "<!--"
     sHTML = sHTML & "@media screen { body{color:" & m_sColor & "; background-color:" & m_sBGColor & "; font-family:arial,verdana,helvetica, sans-serif;font-size:8 } span.q{cursor:crosshair; color:" & m_sColor & "; background-color:" & m_sBGColor & "; font-family: " & m_sFontFamily & "; font-size:" & m_sFontSize & "; text-decoration:'none';} td.q{cursor:crosshair; color:" & m_sColor & "; background-color:" & m_sBGColor & "; font-family: " & m_sFontFamily & "; font-size:" & m_sFontSize & "; text-decoration:'none';} " & _
                             "td{font-family:arial, verdana, sans-serif;font-size:" & 11 & "} " & _
-                            "td.footnoteHeader{colspan=2; text-align=center; background-color:#d3e1eE; color=#000000; font-family:arial, verdana, sans-serif;font-size:" & 10 & "} " & _
-                            "td.footnote{background-color:#f3FfFf; color=#000000; font-family:arial, verdana, sans-serif;font-size:" & 8 & "} " & _
+                            "td.footnoteHeader{colspan=2; text-align:center; background-color:#d3e1eE; color:#000000; font-family:arial, verdana, sans-serif;font-size:" & 10 & "} " & _
+                            "td.footnote{background-color:#f3FfFf; color:#000000; font-family:arial, verdana, sans-serif;font-size:" & 8 & "} " & _
                             "td.title{font-family:arial, verdana, sans-serif;font-size:" & 8 & "} " & _
                             "h2{color:A3C6ED; " & _
                               "font-family: arial,verdana,helvetica, sans-serif;font-size:18;text-decoration:none}}"

@@ -1,4 +1,3 @@
-Imports System.Data.SqlClient
 Imports ABQTest
 
 Public Class RunTests
@@ -73,20 +72,23 @@ Public Class RunTests
 
     <Fact>
     Public Sub DeletingRemovesOnlyThatSetupsResults()
-        For Each sName As String In {"DELA", "DELB", "DELC"}
+        For Each sName As String In {"DELA", "DELB", "DELC", "DELD"}
             FinishRun(NewConfig(sName), 0, 0)
         Next
         Call New clsABQTest("DELA").Delete()
         NewConfig("DELB").DeleteResults()
+        Call New clsABQTest().DeleteResults("DELD")
         Dim oStat As New clsABQStatistic
-        For Each oCase In {Tuple.Create("DELA", 0), Tuple.Create("DELB", 0), Tuple.Create("DELC", 1)}
+        For Each oCase In {Tuple.Create("DELA", 0), Tuple.Create("DELB", 0), Tuple.Create("DELC", 1), Tuple.Create("DELD", 0)}
             oStat.Fill(oCase.Item1)
             Assert.Equal(oCase.Item2, oStat.Count)
         Next
     End Sub
 
     <Fact>
-    Public Sub SqlErrorReachesTheCaller()
-        Assert.Throws(Of SqlException)(Function() New clsABQTest().DeleteResults("STORED"))
+    Public Sub NamedColoursGoIntoThePageAsHex()
+        HTMLSetBGColor(Color.White)
+        HTMLSetColor(Color.Navy)
+        Assert.Contains("color:#000080; background-color:#ffffff;", StartHTML())
     End Sub
 End Class
