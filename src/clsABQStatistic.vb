@@ -31,7 +31,9 @@ Public Class clsABQStatistic
     Private Const MAX_COLS = 100
 
     Public Sub New()
-
+        ' Before the first Fill there are no results, and a click on the chart gets ID 0 as after
+        ' an empty Fill.
+        ReDim m_iIDs(MAX_COLS)
     End Sub
 
     Public Function ID(ByVal i As Integer) As Integer
@@ -39,47 +41,54 @@ Public Class clsABQStatistic
     End Function
 
     Public Sub Fill(ByVal sConfigName)
-        Dim myConnection As New SqlConnection(m_oTest.GetConnectionString)
-        Dim myReader As SqlDataReader
-        Dim myCommand As SqlCommand
-        Dim mySQL As String
-        Dim sDate As String
+        Using myConnection As New SqlConnection(m_oTest.GetConnectionString)
+            Dim myReader As SqlDataReader
+            Dim myCommand As SqlCommand
+            Dim mySQL As String
+            Dim sDate As String
 
-        ' ReDim with an upper bound of MAX_COLS gives 101 slots, so a setting with more than 101
-        ' result rows overflows the arrays.
-        ReDim m_iTimes(MAX_COLS)
-        ReDim m_iWCs(MAX_COLS)
-        ReDim m_iNFs(MAX_COLS)
-        ReDim m_iIDs(MAX_COLS)
-        ReDim m_bConfigChanged(MAX_COLS)
-        reset()
-        myConnection.Open()
-        mySQL = "SELECT configDate,timeUsed,wrongChecked,notFound,ID FROM abq WHERE configName=@configName;"
-        myCommand = New SqlCommand(mySQL, myConnection)
-        ' A name of Nothing is sent as an empty string rather than as a null parameter.
-        myCommand.Parameters.AddWithValue("@configName", CStr(If(sConfigName, "")))
-        myReader = myCommand.ExecuteReader()
-        sDate = ""
-        Do While myReader.Read()
-            ' Only a change of configDate between consecutive rows marks a new group. The first
-            ' row is never marked, and identical dates count as one group only when they arrive
-            ' adjacent.
-            If sDate <> myReader.Item(0).ToString Then
-                sDate = myReader.Item(0).ToString
-                If m_iCount > 0 Then
-                    m_bConfigChanged(m_iCount) = True
+            ' ReDim with an upper bound of MAX_COLS gives 101 slots; a setting with more result rows
+            ' makes them grow by MAX_COLS more.
+            ReDim m_iTimes(MAX_COLS)
+            ReDim m_iWCs(MAX_COLS)
+            ReDim m_iNFs(MAX_COLS)
+            ReDim m_iIDs(MAX_COLS)
+            ReDim m_bConfigChanged(MAX_COLS)
+            reset()
+            myConnection.Open()
+            mySQL = "SELECT configDate,timeUsed,wrongChecked,notFound,ID FROM abq WHERE configName=@configName;"
+            myCommand = New SqlCommand(mySQL, myConnection)
+            ' A name of Nothing is sent as an empty string rather than as a null parameter.
+            myCommand.Parameters.AddWithValue("@configName", CStr(If(sConfigName, "")))
+            myReader = myCommand.ExecuteReader()
+            sDate = ""
+            Do While myReader.Read()
+                If m_iCount > UBound(m_iTimes) Then
+                    ReDim Preserve m_iTimes(m_iCount + MAX_COLS)
+                    ReDim Preserve m_iWCs(m_iCount + MAX_COLS)
+                    ReDim Preserve m_iNFs(m_iCount + MAX_COLS)
+                    ReDim Preserve m_iIDs(m_iCount + MAX_COLS)
+                    ReDim Preserve m_bConfigChanged(m_iCount + MAX_COLS)
                 End If
-            End If
-            m_iTimes(m_iCount) = myReader.GetInt16(1)
-            m_iWCs(m_iCount) = myReader.GetInt16(2)
-            m_iNFs(m_iCount) = myReader.GetInt16(3)
-            m_iIDs(m_iCount) = myReader.GetInt64(4)
-            setMinMax()
-            m_iCount = m_iCount + 1
-        Loop
-        myReader.Close()
-        myConnection.Close()
-
+                ' Only a change of configDate between consecutive rows marks a new group. The first
+                ' row is never marked, and identical dates count as one group only when they arrive
+                ' adjacent.
+                If sDate <> myReader.Item(0).ToString Then
+                    sDate = myReader.Item(0).ToString
+                    If m_iCount > 0 Then
+                        m_bConfigChanged(m_iCount) = True
+                    End If
+                End If
+                m_iTimes(m_iCount) = myReader.GetInt16(1)
+                m_iWCs(m_iCount) = myReader.GetInt16(2)
+                m_iNFs(m_iCount) = myReader.GetInt16(3)
+                m_iIDs(m_iCount) = myReader.GetInt64(4)
+                setMinMax()
+                m_iCount = m_iCount + 1
+            Loop
+            myReader.Close()
+            myConnection.Close()
+        End Using
     End Sub
 
     Public Sub Clear(ByVal pic As PictureBox)
@@ -87,6 +96,7 @@ Public Class clsABQStatistic
         gr = Graphics.FromImage(pic.Image)
         ' Alpha 225 leaves the cleared image slightly transparent white.
         gr.Clear(Color.FromArgb(225, 255, 255, 255))
+        gr.Dispose()
     End Sub
     ''' <summary>
     ''' Draws the selected series onto pic.Image without clearing it, then refreshes pic. Result i

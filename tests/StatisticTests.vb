@@ -40,8 +40,21 @@ Public Class StatisticTests
     End Sub
 
     <Fact>
+    Public Sub ChartTakesMoreThanAHundredResults()
+        For i As Integer = 1 To 102
+            FinishRun(NewConfig("MANY"), i Mod 3, 0)
+        Next
+        Dim oStat As New clsABQStatistic
+        oStat.Fill("MANY")
+        Assert.Equal(102, oStat.Count)
+        Assert.Equal(oStat.ID(0) + 101, oStat.ID(101))
+    End Sub
+
+    <Fact>
     Public Sub ChartOfASetupWithoutResultsStaysEmpty()
         Dim oStat As New clsABQStatistic
+        ' A click on the chart before any setup is chosen finds no result.
+        Assert.Equal(0, oStat.ID(0))
         oStat.Fill("NORESULTS")
         Dim pic As New PictureBox With {.Image = New Bitmap(314, 163)}
         oStat.Show(pic, True, True, True)
