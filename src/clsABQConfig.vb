@@ -56,8 +56,7 @@ Public Class clsABQConfig
 
         ' A name without the "TCF" ending gets ".TCF" appended, and the last four characters are
         ' then cut off to get the setting name, so "test" becomes "test.TCF" and then "test".
-        ' Names shorter than three characters make Substring throw.
-        If sBez.Substring(sBez.Length - 3, 3) <> SER_FILEEXTENSION Then
+        If Right(sBez, 3) <> SER_FILEEXTENSION Then
             sBez = sBez + "." + SER_FILEEXTENSION
         End If
 
@@ -66,20 +65,20 @@ Public Class clsABQConfig
 
             m_sBez = sBez.Substring(0, sBez.Length - 4)
             If Dir(sBez) <> "" Then
-                ' wait until file is not in use
+                ' wait until file is not in use: DeSerialize tries 100 times itself, so 100 rounds
+                ' read the file up to 10000 times before giving up.
                 iCtr = 0
-                oConfig = DeSerialize()
                 Do
+                    oConfig = DeSerialize()
                     iCtr = iCtr + 1
                     Application.DoEvents()
-                    If iCtr = 10000 Then
+                    If iCtr = 100 Then
                         Return False
                     End If
                 Loop While (IsNothing(oConfig))
 
                 ' Every field except the name is copied from the file, and the name stays as
-                ' derived from the path. Font fields are read directly because they have no
-                ' matching public properties.
+                ' derived from the path. Font fields are read directly.
                 m_ID = oConfig.ID
                 m_iCols = oConfig.Cols
                 m_iRows = oConfig.Rows
@@ -114,12 +113,10 @@ Public Class clsABQConfig
         If Dir(m_sBez + "." + SER_FILEEXTENSION) <> "" Then
             ' Answering No leaves the existing file untouched and returns False.
             If MessageBox.Show(m_sBez + " already exists, Replace?", "Confirm replace file", MessageBoxButtons.YesNo) = Windows.Forms.DialogResult.Yes Then
-                Serialize()
-                bRet = True
+                bRet = Serialize()
             End If
         Else
-            Serialize()
-            bRet = True
+            bRet = Serialize()
         End If
         Return bRet
     End Function
@@ -228,19 +225,22 @@ Public Class clsABQConfig
         Return oRet
 
     End Function
-    Private Sub Serialize()
+    Private Function Serialize() As Boolean
         Try
-            ' XmlSerializer writes only public read-write properties. ID has no setter and font
-            ' style has no property, so neither goes into the file.
+            ' XmlSerializer writes only public read-write properties. ID has no setter, so it does
+            ' not go into the file.
             Dim oSerializer As New XmlSerializer(GetType(clsABQConfig))
             ' StreamWriter replaces an existing file of the same name.
-            Dim oStream As TextWriter = New StreamWriter(m_sBez + "." + SER_FILEEXTENSION)
-            oSerializer.Serialize(oStream, Me)
-            oStream.Close()
+            Using oStream As TextWriter = New StreamWriter(m_sBez + "." + SER_FILEEXTENSION)
+                oSerializer.Serialize(oStream, Me)
+                oStream.Close()
+            End Using
+            Return True
         Catch
             MessageBox.Show("Error: File is in use, Try again later.")
+            Return False
         End Try
-    End Sub
+    End Function
 #Region "Properties"
     Public Property Author() As String
         Get
@@ -256,6 +256,14 @@ Public Class clsABQConfig
         End Get
         Set(ByVal Value As Integer)
             m_iFontSize = Value
+        End Set
+    End Property
+    Public Property FontStyle() As Integer
+        Get
+            Return m_iFontStyle
+        End Get
+        Set(ByVal Value As Integer)
+            m_iFontStyle = Value
         End Set
     End Property
     Public Property FontFamily() As String
