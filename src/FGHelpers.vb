@@ -41,10 +41,10 @@ Private Const MAXADAPTER As Integer = 10
     Function DownloadFileTo(ByVal sDownloadUrl As String, ByVal sLocalFile As String) As Boolean
         Dim objWebClient As New System.Net.WebClient
 
-        Dim address As New Uri(sDownloadUrl)
         Dim saveFileString As String = sLocalFile
 
         Try
+            Dim address As New Uri(sDownloadUrl)
             ' True only means the download started. It runs in the background, and later failures
             ' are not reported here.
             objWebClient.DownloadFileAsync(address, saveFileString)

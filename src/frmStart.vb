@@ -73,6 +73,7 @@ Public Class frmStart
     Private Sub btnConfig_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles btnConfig.Click
         Dim frmCfg As New frmConfigABQTest(Me.lstTestConfigs.SelectedItem.ToString)
         frmCfg.ShowDialog()
+        frmCfg.Dispose()
         frmCfg = Nothing
         fillList()
     End Sub
@@ -80,6 +81,7 @@ Public Class frmStart
     Private Sub btnAddTest_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles btnAddTest.Click
         Dim frmAdd As New frmConfigABQTest(-1)
         frmAdd.ShowDialog()
+        frmAdd.Dispose()
         frmAdd = Nothing
         fillList()
     End Sub
@@ -87,7 +89,7 @@ Public Class frmStart
     Private Sub btnDelete_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles btnDelete.Click
         Dim r As DialogResult = MessageBox.Show("Really want to delete " + Me.lstTestConfigs.SelectedItem.ToString, "Confirm delete file", MessageBoxButtons.YesNo)
         If r = DialogResult.Yes Then
-            ' If any step throws, the remaining steps are skipped silently.
+            ' If any step throws, the remaining steps are skipped and the error is shown.
             Try
                 System.IO.File.Delete(Me.lstTestConfigs.SelectedItem.ToString + ".TCF")
                 Dim oTest As New clsABQTest(Me.lstTestConfigs.SelectedItem.ToString)
@@ -95,8 +97,8 @@ Public Class frmStart
                 ' Rewrites the trial file so the trial entry comes back after a delete.
                 Me.TrailDefaultWriteConfig()
                 fillList()
-            Catch
-                'Do nothing
+            Catch ex As Exception
+                MessageBox.Show(ex.Message)
             End Try
         End If
     End Sub
@@ -253,6 +255,7 @@ Public Class frmStart
         Dim g As Graphics = Graphics.FromImage(picStats.Image)
         ' The band is painted before the chart, so the curves draw over it.
         g.FillRectangle(Brushes.AliceBlue, iX, 0, w, Me.picStats.Height)
+        g.Dispose()
         m_oStat.Show(Me.picStats, Me.chkTime.Checked, Me.chkWC.Checked, Me.chkNF.Checked)
         Me.picStats.Refresh()
     End Sub
@@ -273,6 +276,7 @@ Public Class frmStart
         ' Opens the run for the unit that was highlighted last.
         Dim frmTest As New frmRunTest(m_oStat.ID(Me.m_iCurrentUnit))
         frmTest.ShowDialog()
+        frmTest.Dispose()
         frmTest = Nothing
     End Sub
 #End Region
