@@ -64,17 +64,17 @@ Public Class frmConfigABQTest
     doDialog()
   End Sub
   Private Sub doDialog()
-    Dim iMin As Integer
+    Dim iSeconds As Integer
     Try
       ' A short or incomplete MM:SS text makes Substring throw, and the zero result keeps OK
       ' disabled.
-      iMin = CInt((Val(Me.txtTime.Text.Substring(0, 2)) * 60) + Val(Me.txtTime.Text.Substring(3, 2)))
+      iSeconds = CInt((Val(Me.txtTime.Text.Substring(0, 2)) * 60) + Val(Me.txtTime.Text.Substring(3, 2)))
     Catch ex As Exception
-      iMin = 0
+      iSeconds = 0
     End Try
     ' OK stays disabled unless name and find chars are non-blank, the pool has at least twice as
     ' many characters as find (find "AB" needs 4 or more), and the time is above zero.
-    If Trim(Me.txtName.Text) = "" Or Trim(Me.txtFind.Text) = "" Or Trim(Me.txtPool.Text).Length < 2 * Trim(Me.txtFind.Text).Length Or Me.nudRows.Value = 0 Or Me.nudCols.Value = 0 Or iMin = 0 Then
+    If Trim(Me.txtName.Text) = "" Or Trim(Me.txtFind.Text) = "" Or Trim(Me.txtPool.Text).Length < 2 * Trim(Me.txtFind.Text).Length Or Me.nudRows.Value = 0 Or Me.nudCols.Value = 0 Or iSeconds = 0 Then
       Me.btnOK.Enabled = False
     Else
       Me.btnOK.Enabled = True
@@ -84,13 +84,11 @@ Public Class frmConfigABQTest
     updateSample()
   End Sub
   Private Sub updateSample()
-    Dim sSample As Object = ""
-    Dim sDummy As String
+    Dim sSample As String = ""
     For i As Integer = 0 To Me.txtPool.Text.Length - 1
       ' Each pool character gets Blanks spaces in front, and Trim removes the leading ones, so
       ' "ABC" with 1 blank shows "A B C".
-      sDummy = Space(CInt(Me.nudBlanks.Value)) & Me.txtPool.Text.Substring(i, 1)
-      sSample &= sDummy
+      sSample &= Space(CInt(Me.nudBlanks.Value)) & Me.txtPool.Text.Substring(i, 1)
     Next i
     lblSample.Text = Trim(sSample)
   End Sub

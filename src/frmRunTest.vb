@@ -27,18 +27,18 @@ Public Class frmRunTest
     End Sub
 
     ''' <summary>
-    ''' Called from page script. The first two characters are the option, the next two the position,
-    ''' e.g. "0312" gives option 3, position 12.
+    ''' Called from page script. The first two characters are the row, the next two the column,
+    ''' e.g. "0312" gives row 3, column 12.
     ''' </summary>
     Public Sub VBMarkCharacter(ByVal sYYXX As String)
-        Dim iOption As Integer
-        Dim iPos As Integer
+        Dim iRow As Integer
+        Dim iCol As Integer
 
 
-        iOption = Val(sYYXX.Substring(0, 2))
-        iPos = Val(sYYXX.Substring(2, 2))
+        iRow = Val(sYYXX.Substring(0, 2))
+        iCol = Val(sYYXX.Substring(2, 2))
 
-        m_oTest.Mark(iPos, iOption)
+        m_oTest.Mark(iCol, iRow)
     End Sub
 
 
