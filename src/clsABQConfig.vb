@@ -41,8 +41,8 @@ Public Class clsABQConfig
         Dim mySQL As String
 
         mySQL = "DELETE FROM abq WHERE configname=@configname;"
-        Dim m_oTest As New clsABQTest
-        Using oC As New SqlConnection(m_oTest.GetConnectionString())
+        Dim oTest As New clsABQTest
+        Using oC As New SqlConnection(oTest.GetConnectionString())
             Dim oCmd As New SqlCommand(mySQL, oC)
             oCmd.Parameters.AddWithValue("@configname", m_sBez)
             oCmd.Connection.Open()
@@ -160,7 +160,7 @@ Public Class clsABQConfig
         Dim myFont As Font
 
         ' The stored integer is cast back to the FontStyle flags, where 0 means Regular.
-        myFont = New Font(m_sFontName, CSng(m_iFontSize), CType(m_iFontStyle, FontStyle))
+        myFont = New Font(m_sFontName, m_iFontSize, CType(m_iFontStyle, FontStyle))
         Return myFont
 
     End Function

@@ -49,8 +49,6 @@ Public Class clsABQTest
 
         Dim iCount As Integer
 
-        Dim sError As String = ""
-
 
         Using connection As SqlConnection = New SqlConnection(GetConnectionString())
 
@@ -79,7 +77,6 @@ Public Class clsABQTest
     Public Function GetHTML(ByVal iID As Integer) As String
 
 
-        Dim sError As String = ""
         Dim sHTML As String
 
 
@@ -384,7 +381,6 @@ Public Class clsABQTest
 
 
     Private Function GetHeader(ByVal bWithTimeout As Boolean) As String
-        Dim sSheet As String = ""
         Dim sCell As String = ""
 
         If (bWithTimeout) Then

@@ -135,11 +135,11 @@ Public Class frmStart
     ''' </summary>
     Private Sub fillList()
         Me.lstTestConfigs.Items.Clear()
-        Dim oItem As Object
-        oItem = Dir("*.TCF")
-        Do While oItem <> ""
-            Me.lstTestConfigs.Items.Add(CType(oItem.ToString.Substring(0, oItem.ToString.Length - 4), Object))
-            oItem = Dir()
+        Dim sItem As String
+        sItem = Dir("*.TCF")
+        Do While sItem <> ""
+            Me.lstTestConfigs.Items.Add(sItem.Substring(0, sItem.Length - 4))
+            sItem = Dir()
         Loop
 
         doDialog()
@@ -234,7 +234,7 @@ Public Class frmStart
     End Sub
 
     Private Sub updateItemRect(ByVal pnt As Point)
-        Dim iUnit As Integer = ((pnt.X + CDbl(Me.m_iUnitWidth) / 2) \ Me.m_iUnitWidth)
+        Dim iUnit As Integer = ((pnt.X + Me.m_iUnitWidth / 2) \ Me.m_iUnitWidth)
         ' The chart is redrawn only when the pointer moves into a different unit, not on every
         ' move.
         If Me.m_iCurrentUnit <> iUnit Then
